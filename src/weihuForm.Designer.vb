@@ -1,0 +1,106 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class weihuForm
+    Inherits System.Windows.Forms.Form
+
+    'Form 重写 Dispose，以清理组件列表。
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Windows 窗体设计器所必需的
+    Private components As System.ComponentModel.IContainer
+
+    '注意: 以下过程是 Windows 窗体设计器所必需的
+    '可以使用 Windows 窗体设计器修改它。  
+    '不要使用代码编辑器修改它。
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(weihuForm))
+        Me.DataGridView1 = New System.Windows.Forms.DataGridView
+        Me.ButtonOK = New System.Windows.Forms.Button
+        Me.ButtonQuit = New System.Windows.Forms.Button
+        Me.Buttonrush = New System.Windows.Forms.Button
+        Me.Label1 = New System.Windows.Forms.Label
+        CType(Me.DataGridView1, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.SuspendLayout()
+        '
+        'DataGridView1
+        '
+        Me.DataGridView1.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
+        Me.DataGridView1.Location = New System.Drawing.Point(7, 41)
+        Me.DataGridView1.Name = "DataGridView1"
+        Me.DataGridView1.RowTemplate.Height = 23
+        Me.DataGridView1.Size = New System.Drawing.Size(658, 467)
+        Me.DataGridView1.TabIndex = 0
+        '
+        'ButtonOK
+        '
+        Me.ButtonOK.Location = New System.Drawing.Point(191, 525)
+        Me.ButtonOK.Name = "ButtonOK"
+        Me.ButtonOK.Size = New System.Drawing.Size(75, 23)
+        Me.ButtonOK.TabIndex = 1
+        Me.ButtonOK.Text = "确  定"
+        Me.ButtonOK.UseVisualStyleBackColor = True
+        '
+        'ButtonQuit
+        '
+        Me.ButtonQuit.Location = New System.Drawing.Point(385, 525)
+        Me.ButtonQuit.Name = "ButtonQuit"
+        Me.ButtonQuit.Size = New System.Drawing.Size(75, 23)
+        Me.ButtonQuit.TabIndex = 2
+        Me.ButtonQuit.Text = "退  出"
+        Me.ButtonQuit.UseVisualStyleBackColor = True
+        '
+        'Buttonrush
+        '
+        Me.Buttonrush.Location = New System.Drawing.Point(26, 7)
+        Me.Buttonrush.Name = "Buttonrush"
+        Me.Buttonrush.Size = New System.Drawing.Size(75, 23)
+        Me.Buttonrush.TabIndex = 3
+        Me.Buttonrush.Text = "刷  新"
+        Me.Buttonrush.UseVisualStyleBackColor = True
+        '
+        'Label1
+        '
+        Me.Label1.AutoSize = True
+        Me.Label1.Location = New System.Drawing.Point(485, 530)
+        Me.Label1.Name = "Label1"
+        Me.Label1.Size = New System.Drawing.Size(179, 12)
+        Me.Label1.TabIndex = 4
+        Me.Label1.Text = "选中一行按Del键可删除一行记录"
+        '
+        'weihuForm
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 12.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(670, 557)
+        Me.Controls.Add(Me.Label1)
+        Me.Controls.Add(Me.Buttonrush)
+        Me.Controls.Add(Me.ButtonQuit)
+        Me.Controls.Add(Me.ButtonOK)
+        Me.Controls.Add(Me.DataGridView1)
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.Fixed3D
+        Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
+        Me.MaximizeBox = False
+        Me.Name = "weihuForm"
+        Me.ShowInTaskbar = False
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+        Me.Text = "维护"
+        CType(Me.DataGridView1, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+    Friend WithEvents DataGridView1 As System.Windows.Forms.DataGridView
+    Friend WithEvents ButtonOK As System.Windows.Forms.Button
+    Friend WithEvents ButtonQuit As System.Windows.Forms.Button
+    Friend WithEvents Buttonrush As System.Windows.Forms.Button
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+End Class
