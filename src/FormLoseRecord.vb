@@ -13,7 +13,7 @@ Public Class FormLoseRecord
     ''' string, and both must name the same file.
     ''' </summary>
     Function DB_CnStr() As String
-        Return "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Application.StartupPath & "./calnolia.mdb;" & _
+        Return "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Application.StartupPath & "/calnolia.mdb;" & _
                "Persist Security Info=False;Jet OLEDB:Database Password=YOUR_DB_PASSWORD"
     End Function
 

@@ -24,6 +24,7 @@ Public Class getClientInfo
             Return cpuInfo
         Catch ex As Exception
             cpuInfo = "None"
+            Return cpuInfo
         Finally
         End Try
     End Function
@@ -45,6 +46,7 @@ Public Class getClientInfo
             Return hdInfo
         Catch ex As Exception
             hdInfo = "None"
+            Return hdInfo
         Finally
         End Try
     End Function

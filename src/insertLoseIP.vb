@@ -7,7 +7,7 @@ Class insertLoseIP
     '数据库连接字符串
     Function DB_CnStr() As String
         ' The database file is looked for in the application's startup folder.
-        Return "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Windows.Forms.Application.StartupPath & "./calnolia.mdb;Persist Security Info=False;Jet OLEDB:Database Password=YOUR_DB_PASSWORD"
+        Return "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Windows.Forms.Application.StartupPath & "/calnolia.mdb;Persist Security Info=False;Jet OLEDB:Database Password=YOUR_DB_PASSWORD"
     End Function
     'Access数据库打开
     Sub DBCon()
