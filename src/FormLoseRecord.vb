@@ -43,14 +43,16 @@ Public Class FormLoseRecord
             oleCmmand = New System.Data.OleDb.OleDbCommandBuilder(adp)
 
             '填充数据集
-            adp.Fill(ds)
+            Try
+                adp.Fill(ds)
 
-            DataGridView1.DataSource = ds.Tables(0)
+                DataGridView1.DataSource = ds.Tables(0)
 
-            DataGridView1.ReadOnly = True
-
-            '关闭连接
-            dbconn.Close()
+                DataGridView1.ReadOnly = True
+            Finally
+                '关闭连接
+                dbconn.Close()
+            End Try
 
         End If
     End Sub
@@ -72,10 +74,12 @@ Public Class FormLoseRecord
         dbconn.Open()
 
         '更新
-        adp.Update(ds)
-
-        '关闭连接
-        dbconn.Close()
+        Try
+            adp.Update(ds)
+        Finally
+            '关闭连接
+            dbconn.Close()
+        End Try
 
         '弹出提示信息
         msgbox("操作成功！")
@@ -106,12 +110,14 @@ Public Class FormLoseRecord
             oleCmmand = New System.Data.OleDb.OleDbCommandBuilder(adp)
 
             '填充数据集
-            adp.Fill(ds)
+            Try
+                adp.Fill(ds)
 
-            DataGridView1.DataSource = ds.Tables(0)
-
-            '关闭连接
-            dbconn.Close()
+                DataGridView1.DataSource = ds.Tables(0)
+            Finally
+                '关闭连接
+                dbconn.Close()
+            End Try
         End If
     End Sub
 End Class

@@ -29,8 +29,11 @@ Class insertLoseIP
         com.Parameters.AddWithValue("@switchPort", If(switchPort, String.Empty))
         ' The loss time is stored as local-time text in the current culture's format.
         com.Parameters.AddWithValue("@loseTime", DateTime.Now.ToString())
-        com.ExecuteNonQuery()
-        con.Close()
+        Try
+            com.ExecuteNonQuery()
+        Finally
+            con.Close()
+        End Try
 
     End Sub
 End Class

@@ -40,12 +40,14 @@ Public Class weihuForm
             oleCmmand = New System.Data.OleDb.OleDbCommandBuilder(adp)
 
             '填充数据集
-            adp.Fill(ds)
+            Try
+                adp.Fill(ds)
 
-            DataGridView1.DataSource = ds.Tables(0)
-
-            '关闭连接
-            dbconn.Close()
+                DataGridView1.DataSource = ds.Tables(0)
+            Finally
+                '关闭连接
+                dbconn.Close()
+            End Try
 
         End If
     End Sub
@@ -63,10 +65,12 @@ Public Class weihuForm
         dbconn.Open()
 
         '更新
-        adp.Update(ds)
-
-        '关闭连接
-        dbconn.Close()
+        Try
+            adp.Update(ds)
+        Finally
+            '关闭连接
+            dbconn.Close()
+        End Try
 
         '弹出提示信息
         msgbox("操作成功")
@@ -101,12 +105,14 @@ Public Class weihuForm
             oleCmmand = New System.Data.OleDb.OleDbCommandBuilder(adp)
 
             '填充数据集
-            adp.Fill(ds)
+            Try
+                adp.Fill(ds)
 
-            DataGridView1.DataSource = ds.Tables(0)
-
-            '关闭连接
-            dbconn.Close()
+                DataGridView1.DataSource = ds.Tables(0)
+            Finally
+                '关闭连接
+                dbconn.Close()
+            End Try
 
         End If
     End Sub
