@@ -8,7 +8,7 @@ Public Class MainForm
         Dim info As New getClientInfo
         Try
             Dim sc As New ServiceReference1.Service1SoapClient
-            sc.CollectionClientInfo(info.GetHostName(), info.GetIP(), info.GetCupId(), info.GetMainHardDiskId(), _
+            sc.CollectionClientInfo(info.GetHostName(), info.GetIP(), info.GetCpuId(), info.GetMainHardDiskId(), _
                                     My.Application.Info.AssemblyName, My.Application.Info.Version.Major)
         Catch ex As Exception
             MsgBox("无法连接服务器：" & ex.Message)

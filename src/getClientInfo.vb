@@ -4,7 +4,7 @@ Public Class getClientInfo
     Public Function GetHostName() As String
         Return Dns.GetHostName()
     End Function
-    Public Function GetCupId() As String
+    Public Function GetCpuId() As String
         Dim cpuInfo As String = ""
         Dim Class_Win32_Processor As ManagementClass
         Dim Instances_Win32_Processor As ManagementObjectCollection

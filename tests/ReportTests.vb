@@ -31,6 +31,6 @@ Public Class ReportTests
     <Fact>
     Sub ProcessorIdIsNoneWhenWmiFails()
         Environment.SetEnvironmentVariable("Win32_Processor_ProcessorID", Nothing)
-        Assert.Equal("None", New getClientInfo().GetCupId())
+        Assert.Equal("None", New getClientInfo().GetCpuId())
     End Sub
 End Class
