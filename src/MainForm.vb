@@ -45,7 +45,7 @@ Public Class MainForm
                 answered = False
             End Try
             If Not answered Then
-                lose.intertRecord(row("ward").ToString(), row("switchName").ToString(), row("switchPort").ToString(), _
+                lose.insertRecord(row("ward").ToString(), row("switchName").ToString(), row("switchPort").ToString(), _
                                   row("roomNo").ToString(), row("ip").ToString())
                 count += 1
             End If

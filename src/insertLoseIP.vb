@@ -15,7 +15,7 @@ Class insertLoseIP
         con.Open()
     End Sub
     ' 插入记录 
-    Sub intertRecord(ByVal ward As String, ByVal switchName As String, ByVal switchPort As String, ByVal roomNo As String, ByVal ip As String)
+    Sub insertRecord(ByVal ward As String, ByVal switchName As String, ByVal switchPort As String, ByVal roomNo As String, ByVal ip As String)
         ' OleDb binds "?" placeholders by position, not by name, so parameters must be added in
         ' the column order listed here.
         Dim sqlstr As String = "insert into loseIP(IP,ward,roomNo,switchName,switchPort,loseTime) values(?,?,?,?,?,?)"
