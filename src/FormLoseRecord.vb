@@ -88,7 +88,7 @@ Public Class FormLoseRecord
     ''' <summary>
     ''' Replacing ds and adp drops any deletions not yet saved. The grid keeps ReadOnly from load.
     ''' </summary>
-    Private Sub Buttonrush_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Buttonrush.Click
+    Private Sub ButtonRefresh_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonRefresh.Click
         '添加连接对象
         dbconn = New System.Data.OleDb.OleDbConnection
         dbconn.ConnectionString = DB_CnStr()

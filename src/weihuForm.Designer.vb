@@ -26,7 +26,7 @@ Partial Class weihuForm
         Me.DataGridView1 = New System.Windows.Forms.DataGridView
         Me.ButtonOK = New System.Windows.Forms.Button
         Me.ButtonQuit = New System.Windows.Forms.Button
-        Me.Buttonrush = New System.Windows.Forms.Button
+        Me.ButtonRefresh = New System.Windows.Forms.Button
         Me.Label1 = New System.Windows.Forms.Label
         CType(Me.DataGridView1, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
@@ -58,14 +58,14 @@ Partial Class weihuForm
         Me.ButtonQuit.Text = "退  出"
         Me.ButtonQuit.UseVisualStyleBackColor = True
         '
-        'Buttonrush
+        'ButtonRefresh
         '
-        Me.Buttonrush.Location = New System.Drawing.Point(26, 7)
-        Me.Buttonrush.Name = "Buttonrush"
-        Me.Buttonrush.Size = New System.Drawing.Size(75, 23)
-        Me.Buttonrush.TabIndex = 3
-        Me.Buttonrush.Text = "刷  新"
-        Me.Buttonrush.UseVisualStyleBackColor = True
+        Me.ButtonRefresh.Location = New System.Drawing.Point(26, 7)
+        Me.ButtonRefresh.Name = "ButtonRefresh"
+        Me.ButtonRefresh.Size = New System.Drawing.Size(75, 23)
+        Me.ButtonRefresh.TabIndex = 3
+        Me.ButtonRefresh.Text = "刷  新"
+        Me.ButtonRefresh.UseVisualStyleBackColor = True
         '
         'Label1
         '
@@ -82,7 +82,7 @@ Partial Class weihuForm
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(670, 557)
         Me.Controls.Add(Me.Label1)
-        Me.Controls.Add(Me.Buttonrush)
+        Me.Controls.Add(Me.ButtonRefresh)
         Me.Controls.Add(Me.ButtonQuit)
         Me.Controls.Add(Me.ButtonOK)
         Me.Controls.Add(Me.DataGridView1)
@@ -101,6 +101,6 @@ Partial Class weihuForm
     Friend WithEvents DataGridView1 As System.Windows.Forms.DataGridView
     Friend WithEvents ButtonOK As System.Windows.Forms.Button
     Friend WithEvents ButtonQuit As System.Windows.Forms.Button
-    Friend WithEvents Buttonrush As System.Windows.Forms.Button
+    Friend WithEvents ButtonRefresh As System.Windows.Forms.Button
     Friend WithEvents Label1 As System.Windows.Forms.Label
 End Class

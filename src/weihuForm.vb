@@ -83,7 +83,7 @@ Public Class weihuForm
     ''' <summary>
     ''' Pending edits are lost here, since ds and adp are replaced.
     ''' </summary>
-    Private Sub Buttonrush_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Buttonrush.Click
+    Private Sub ButtonRefresh_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonRefresh.Click
         '添加连接对象
         dbconn = New System.Data.OleDb.OleDbConnection
         dbconn.ConnectionString = DB_CnStr()

@@ -16,7 +16,7 @@ Public Class FormTests
             ' A failing row stops 确定 before its message; 刷新 drops what was not saved.
             Grid(form).Rows.Add("W", "S", "P", "R", "127.0.0.5")
             Assert.ThrowsAny(Of Exception)(AddressOf form.ButtonOK.PerformClick)
-            form.Buttonrush.PerformClick()
+            form.ButtonRefresh.PerformClick()
             Assert.Equal({"W2x", "W5"}, Grid(form).Rows.Cast(Of DataRow).Select(Function(r) r("区域")))
 
             form.ButtonQuit.PerformClick()
