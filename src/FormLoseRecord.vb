@@ -6,7 +6,7 @@ Public Class FormLoseRecord
     Dim dbconn As System.Data.OleDb.OleDbConnection
     Dim ds As System.Data.DataSet
     Dim adp As System.Data.OleDb.OleDbDataAdapter
-    Dim oleCmmand As System.Data.OleDb.OleDbCommandBuilder
+    Dim oleCommandBuilder As System.Data.OleDb.OleDbCommandBuilder
 
     ''' <summary>
     ''' Jet 4.0 is a 32-bit provider, so the process must run as 32-bit. weihuForm builds the same
@@ -40,7 +40,7 @@ Public Class FormLoseRecord
             adp = New System.Data.OleDb.OleDbDataAdapter(sql, dbconn)
 
             '构建命令
-            oleCmmand = New System.Data.OleDb.OleDbCommandBuilder(adp)
+            oleCommandBuilder = New System.Data.OleDb.OleDbCommandBuilder(adp)
 
             '填充数据集
             Try
@@ -107,7 +107,7 @@ Public Class FormLoseRecord
             adp = New System.Data.OleDb.OleDbDataAdapter(sql, dbconn)
 
             '构建命令
-            oleCmmand = New System.Data.OleDb.OleDbCommandBuilder(adp)
+            oleCommandBuilder = New System.Data.OleDb.OleDbCommandBuilder(adp)
 
             '填充数据集
             Try

@@ -6,7 +6,7 @@ Public Class weihuForm
     Dim dbconn As System.Data.OleDb.OleDbConnection
     Dim ds As System.Data.DataSet
     Dim adp As System.Data.OleDb.OleDbDataAdapter
-    Dim oleCmmand As System.Data.OleDb.OleDbCommandBuilder
+    Dim oleCommandBuilder As System.Data.OleDb.OleDbCommandBuilder
 
     ''' <summary>
     ''' Same rules as FormLoseRecord.DB_CnStr: 32-bit Jet provider, with calnolia.mdb beside the
@@ -37,7 +37,7 @@ Public Class weihuForm
             adp = New System.Data.OleDb.OleDbDataAdapter(sql, dbconn)
 
             '构建命令
-            oleCmmand = New System.Data.OleDb.OleDbCommandBuilder(adp)
+            oleCommandBuilder = New System.Data.OleDb.OleDbCommandBuilder(adp)
 
             '填充数据集
             Try
@@ -102,7 +102,7 @@ Public Class weihuForm
             adp = New System.Data.OleDb.OleDbDataAdapter(sql, dbconn)
 
             '构建命令
-            oleCmmand = New System.Data.OleDb.OleDbCommandBuilder(adp)
+            oleCommandBuilder = New System.Data.OleDb.OleDbCommandBuilder(adp)
 
             '填充数据集
             Try
